@@ -82,7 +82,7 @@ Public Class Main
             Subfix_fn_lst.Text = map_Format_to_Visual(Subfix_fn)
             ' The control name is built from Area, so Area must be 1, 2 or 3 to match
             ' Area_rad_1..3. Any other value throws, and the Catch below shows the message.
-            Area_tab.Controls("Area_rad_" & Area).Select()
+            CType(Area_tab.Controls("Area_rad_" & Area), RadioButton).Checked = True
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "What is wrong")
