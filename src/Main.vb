@@ -32,6 +32,7 @@ Public Class Main
                 iBitmap = CType(iData.GetData(GetType(System.Drawing.Bitmap)), System.Drawing.Bitmap)
 
                 iBitmap.Save(theFile, System.Drawing.Imaging.ImageFormat.Png)
+                iBitmap.Dispose()
 
             End If
 
